@@ -16,7 +16,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.ZendaVia.frmMain
+            Me.MainForm = Global.ZendaVia.frmDownload
         End Sub
     End Class
 End Namespace
