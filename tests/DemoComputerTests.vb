@@ -1,30 +1,24 @@
+Imports System.Diagnostics
+
 <Collection("StandIn")>
 Public Class DemoComputerTests
 
     ''' <summary>
-    ''' Runs Kolibri's IstDemoComputer in an application domain of its own, whose config names
-    ''' baseAddress as the licence download area.
+    ''' Runs Kolibri's own start, which asks IstDemoComputer, from a folder of the test's whose
+    ''' config names baseAddress as the licence download area.
     ''' </summary>
     Private Shared Function IstDemoComputer(baseAddress As String) As Boolean
-        Dim config As String = IO.Path.GetTempFileName()
-        IO.File.WriteAllText(config, "<configuration><appSettings><add key=""InternetLicensePath"" value=""" &
-                                     baseAddress & """ /></appSettings></configuration>")
-        Dim domain As AppDomain = AppDomain.CreateDomain("Kolibri", Nothing, New AppDomainSetup With {
-            .ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = config})
-        Try
-            Return CType(domain.CreateInstanceAndUnwrap(GetType(Probe).Assembly.FullName, GetType(Probe).FullName), Probe).IstDemoComputer()
-        Finally
-            AppDomain.Unload(domain)
-        End Try
+        Dim exe As String = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName, "Kolibri.exe")
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(DemoComputerTests).Assembly.Location), "Kolibri.exe"), exe)
+        IO.File.WriteAllText(exe & ".config", "<configuration><appSettings><add key=""InternetLicensePath"" value=""" &
+                                              baseAddress & """ /></appSettings></configuration>")
+        Using kolibri As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {
+                .UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim answer As String = kolibri.StandardOutput.ReadToEnd()
+            kolibri.WaitForExit()
+            Return answer.Contains("ist ein Demo-Computer")
+        End Using
     End Function
-
-    Public Class Probe
-        Inherits MarshalByRefObject
-
-        Public Function IstDemoComputer() As Boolean
-            Return Kolibri.modDemoComputer.IstDemoComputer()
-        End Function
-    End Class
 
     ''' <summary>Writes the list into a folder of its own and returns that folder as a file:// URL.</summary>
     Private Shared Function DownloadArea(ParamArray lines() As String) As String

@@ -11,14 +11,16 @@ Public Class StandInFixture
     Private ReadOnly mStandIn As Process
 
     Public Sub New()
-        ' Mono's settings provider reads only the entry program's config, which a test domain lacks,
-        ' so the stand-in's ZendaVia config, copied as Tests.dll.config, is applied here.
-        Dim section = CType(ConfigurationManager.GetSection("applicationSettings/ZendaVia.My.MySettings"), ClientSettingsSection)
+        ' Mono's settings provider reads only the entry program's config, here the test runner's, so
+        ' the stand-in's ZendaVia config, copied as Tests.dll.config, is applied here.
+        Dim map As New ExeConfigurationFileMap With {.ExeConfigFilename = GetType(StandInFixture).Assembly.Location & ".config"}
+        Dim section = CType(ConfigurationManager.OpenMappedExeConfiguration(map, ConfigurationUserLevel.None).GetSection(
+            "applicationSettings/ZendaVia.My.MySettings"), ClientSettingsSection)
         For Each setting As SettingElement In section.Settings
             ZendaVia.My.MySettings.Default(setting.Name) = setting.Value.ValueXml.InnerText
         Next
         Dim port As Integer = New Uri(ZendaVia.My.MySettings.Default.ZendaVia_ch_prinerio_connect_LicenceService17).Port
-        Dim exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "LanlavikOnline.exe")
+        Dim exe As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(StandInFixture).Assembly.Location), "LanlavikOnline.exe")
         mStandIn = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & port) With {
             .UseShellExecute = False, .RedirectStandardOutput = True})
         ' The stand-in writes its first line once it listens.
