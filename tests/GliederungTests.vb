@@ -55,14 +55,17 @@ Public Class GliederungTests
     End Sub
 
     <Fact>
-    Public Sub DokString_OfMalformedText_LeavesDokNothing()
+    Public Sub DokString_OfMalformedText_Throws_AndKeepsTheDocument()
         Dim bkp As New clsBKP
-        bkp.DokString = "<LANLAVIK><Head>"
-        Assert.Null(bkp.Dok)
+        bkp.Setze_Position("1", "Vorbereitungsarbeiten", Nothing, Nothing)
+        Assert.Throws(Of ArgumentException)(Sub() bkp.DokString = "<LANLAVIK><Head>")
+        bkp.Setze_Position("2", "Gebäude", Nothing, Nothing)
+        Assert.Equal({"1", "2"}, bkp.Dok.Body.Position.Select(Function(p) p.Code))
 
         Dim ebkp As New clsEBKP
-        ebkp.DokString = "no xml"
-        Assert.Null(ebkp.Dok)
+        ebkp.Setze_Gliederung("eBKP-H", "eBKP-H", "de", 2020, 2020)
+        Assert.Throws(Of ArgumentException)(Sub() ebkp.DokString = "<Other/>")
+        Assert.Equal("2020", ebkp.Dok.Head.Gliederung.Versionsjahr)
     End Sub
 
 End Class

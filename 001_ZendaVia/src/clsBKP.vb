@@ -59,9 +59,10 @@ Public Class clsBKP
 
   Public Property DokString As String
     Set(value As String)
-      ' On malformed XML, Dok becomes Nothing instead of keeping its previous content, and the
-      ' failure result is discarded.
-      Me.Dok_Deserialize(Me.Dok, value)
+      ' On malformed XML, Dok keeps its previous content and an ArgumentException is thrown.
+      Dim NewDok As DokBKP = Nothing
+      If Not Me.Dok_Deserialize(NewDok, value) Then Throw New ArgumentException("Der Text ist kein gültiges BKP-Dokument.", NameOf(value))
+      Me.Dok = NewDok
     End Set
     Get
       Return Dok_Serialize(Me.Dok)

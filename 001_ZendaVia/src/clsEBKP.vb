@@ -246,9 +246,11 @@ Public Class clsEBKP
             Return Dok_Serialize(Me.Dok)
         End Get
         Set(ByVal value As String)
-            ' If the text can't be read as DokEBKP, Dok becomes Nothing, and the Setze_ methods
-            ' and DokString then fail with a null reference.
-            Dok_Deserialize(Me.Dok, value)
+            ' If the text can't be read as DokEBKP, Dok keeps its previous content and an
+            ' ArgumentException is thrown.
+            Dim NewDok As clsEBKP.DokEBKP = Nothing
+            If Not Dok_Deserialize(NewDok, value) Then Throw New ArgumentException("Der Text ist kein gültiges eBKP-Dokument.", NameOf(value))
+            Me.Dok = NewDok
         End Set
     End Property
 

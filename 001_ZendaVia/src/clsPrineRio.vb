@@ -212,7 +212,8 @@ Public Class clsPrineRio
 
     ''' <summary>
     ''' Downloads one BKP version in the given language and saves it in gDataDir. Returns False for
-    ''' an unknown language code, a failed login, a failed or empty download, or a failed save.
+    ''' an unknown language code, a failed login, a failed or empty download, or a failed
+    ''' serialization or save.
     ''' </summary>
     Public Function BKP_Downloaden(Sprachcode As String, Versionsjahr As Integer) As Boolean
 
@@ -279,7 +280,7 @@ Public Class clsPrineRio
             Dim Filename As String = String.Format("BKP_{0}_{1}.crbfile", Sprachcode, Versionsjahr.ToString)
             Dim sFilename As String = IO.Path.Combine(gDataDir, Filename)
             Dim Speicher As New clsSpeicherung
-            Return Speicher.SaveFile(sFilename, LANLAVIKString)
+            Return LANLAVIKString <> "" AndAlso Speicher.SaveFile(sFilename, LANLAVIKString)
         Catch ex As Exception
             Return False
         End Try
@@ -401,7 +402,7 @@ Public Class clsPrineRio
                             TypString, Sprachcode, Versionsjahr.ToString)
             Dim sFilename As String = System.IO.Path.Combine(gDataDir, Filename)
             Dim Speicher As New clsSpeicherung
-            Return Speicher.SaveFile(sFilename, LANLAVIKString)
+            Return LANLAVIKString <> "" AndAlso Speicher.SaveFile(sFilename, LANLAVIKString)
         Catch ex As Exception
             Return False
         End Try

@@ -20,12 +20,12 @@ Module UserHasAdminRights
          ByRef lpMachineName As String,
          <MarshalAs(UnmanagedType.VBByRefStr)>
          ByRef lpDatabaseName As String,
-         ByVal dwDesiredAccess As Integer) As Integer
+         ByVal dwDesiredAccess As Integer) As IntPtr
 
     End Function
 
     <DllImport("advapi32.dll", EntryPoint:="CloseServiceHandle", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)>
-    Private Function os_CloseServiceHandle(ByVal hSCObject As Integer) As Integer
+    Private Function os_CloseServiceHandle(ByVal hSCObject As IntPtr) As Integer
     End Function
 
     Public Function HasAdminRights() As Boolean
@@ -34,7 +34,7 @@ Module UserHasAdminRights
 
         Dim lpMachineName As String  'computer name (local computer name if a null string)
         Dim lpDatabaseName As String 'SCM database name or a null string (uses the default SCM database)
-        Dim lngRetval As Integer
+        Dim lngRetval As IntPtr
 
         ' Both names stay Nothing, so the local computer and its default SCM database are opened.
         ' Asking for write access as well as read and execute is what makes the call fail for
@@ -43,7 +43,7 @@ Module UserHasAdminRights
 
         ' A nonzero handle means access was granted and must be closed. Zero means failure for any
         ' reason and is reported as no rights.
-        If lngRetval Then
+        If lngRetval <> IntPtr.Zero Then
             'User has Administrator rights
             os_CloseServiceHandle(lngRetval)
 
