@@ -256,13 +256,13 @@ Public Class clsEBKP
 
     'Dokument -> String
     Private Function Dok_Serialize(X As clsEBKP.DokEBKP) As String
-        Dim XX() As Byte = Me.Dok_Serialize_Dok(X, GetType(clsEBKP.DokEBKP))
-        If XX Is Nothing Then
+        Dim DokBytes() As Byte = Me.Dok_Serialize_Dok(X, GetType(clsEBKP.DokEBKP))
+        If DokBytes Is Nothing Then
             Return ""
         Else
             ' Uses the same UTF-8 encoding that Dok_Deserialize uses to turn the string back into
             ' bytes.
-            Return System.Text.Encoding.UTF8.GetString(XX)
+            Return System.Text.Encoding.UTF8.GetString(DokBytes)
         End If
     End Function
 
@@ -285,10 +285,10 @@ Public Class clsEBKP
 
     'String -> Dokument
     Private Function Dok_Deserialize(ByRef X As clsEBKP.DokEBKP, XString As String) As Boolean
-        Dim XXBytes() As Byte = System.Text.Encoding.UTF8.GetBytes(XString)
-        Dim XX0 As Object = Nothing
-        If Dok_Deserialize_Dok(XX0, GetType(clsEBKP.DokEBKP), XXBytes) = True Then
-            X = CType(XX0, clsEBKP.DokEBKP)
+        Dim Bytes() As Byte = System.Text.Encoding.UTF8.GetBytes(XString)
+        Dim objX As Object = Nothing
+        If Dok_Deserialize_Dok(objX, GetType(clsEBKP.DokEBKP), Bytes) = True Then
+            X = CType(objX, clsEBKP.DokEBKP)
             Return True
         Else
             X = Nothing
