@@ -381,10 +381,9 @@ Public Class clsPrineRio
         'jetzt speichern
         Dim NEBKP As New clsEBKP
         'Gliederung setzen
-        Dim iAusgabejahrTMP As Integer = OEBKP.version
         ' The version is passed as both Versionsjahr and Ausgabejahr, so Version and Release in
         ' the file are always equal.
-        NEBKP.Setze_Gliederung(OEBKP.title, OEBKP.abbreviatedTitle, Sprachcode, OEBKP.version, iAusgabejahrTMP)
+        NEBKP.Setze_Gliederung(OEBKP.title, OEBKP.abbreviatedTitle, Sprachcode, OEBKP.version, OEBKP.version)
         'Position downloaden _____________________________
         For i As Integer = 0 To OEBKP.subNodes.Length - 1
             Me.p_Download_EBKP_Position(OEBKP.subNodes(i), NEBKP)
