@@ -34,18 +34,18 @@ Module UserHasAdminRights
 
         Dim lpMachineName As String  'computer name (local computer name if a null string)
         Dim lpDatabaseName As String 'SCM database name or a null string (uses the default SCM database)
-        Dim lngRetval As IntPtr
+        Dim hSCManager As IntPtr
 
         ' Both names stay Nothing, so the local computer and its default SCM database are opened.
         ' Asking for write access as well as read and execute is what makes the call fail for
         ' non-administrators.
-        lngRetval = os_OpenSCManager(lpMachineName, lpDatabaseName, os_GENERIC_READ Or os_GENERIC_WRITE Or os_GENERIC_EXECUTE)
+        hSCManager = os_OpenSCManager(lpMachineName, lpDatabaseName, os_GENERIC_READ Or os_GENERIC_WRITE Or os_GENERIC_EXECUTE)
 
         ' A nonzero handle means access was granted and must be closed. Zero means failure for any
         ' reason and is reported as no rights.
-        If lngRetval <> IntPtr.Zero Then
+        If hSCManager <> IntPtr.Zero Then
             'User has Administrator rights
-            os_CloseServiceHandle(lngRetval)
+            os_CloseServiceHandle(hSCManager)
 
             HasAdminRights = True
         Else
